@@ -1,0 +1,51 @@
+Imports System.ComponentModel
+Imports System.IO
+Module MainModule
+    Public Notice As NotifyIcon
+    Public strDataPath As String
+
+    Public Sub LoadHelp()
+        Try
+            Process.Start("http://www.sample-vendor.example/QO/Help/Help.html")
+        Catch ex As Win32Exception When ex.ErrorCode = &H80004005
+            MessageBox.Show(ex.Message)
+        Catch ex As Win32Exception
+            MessageBox.Show(ex.Message)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Makes the shortcut in the Startup folder match StartupFlag, so call it after that flag
+    ''' changes.
+    ''' </summary>
+    Public Sub SetStartup()
+        ' スタートアップパス
+        Dim strPath As String = Environment.GetFolderPath(Environment.SpecialFolder.Startup)
+        ' 実行ファイル名
+        Dim strLinkName As String = My.Application.Info.ProductName & ".lnk"
+        ' Both names come from ProductName, so the shortcut works only while the executable file
+        ' is named after the product.
+        Dim strFileName As String = My.Application.Info.ProductName & ".exe"
+
+        ' With the flag on, a shortcut of the same name is overwritten. With it off, the shortcut
+        ' is deleted only if present.
+        If Settings.Instance.StartupFlag Then
+            Dim clsShortcut As Object
+            Dim strTarget As String
+            Dim objShortcut As Object
+
+            ' This is a late-bound COM call. The members below are resolved only at run time, so a
+            ' mistake there fails when the option is turned on, not at build.
+            objShortcut = CreateObject("WScript.Shell")
+            strTarget = Application.StartupPath
+
+            ' オプションが選択された場合
+            clsShortcut = objShortcut.CreateShortcut(Path.Combine(strPath, strLinkName))
+            clsShortcut.targetpath() = Path.Combine(strTarget, strFileName)
+            clsShortcut.save()
+        Else
+            ' オプションが選択されていない場合
+            If File.Exists(Path.Combine(strPath, strLinkName)) Then File.Delete(Path.Combine(strPath, strLinkName))
+        End If
+    End Sub
+End Module

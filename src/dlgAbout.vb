@@ -1,0 +1,10 @@
+Public Class dlgAbout
+
+    Private Sub dlgAbout_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+
+        lblProductName.Text = My.Application.Info.ProductName
+        lblVersion.Text = "バージョン " & My.Application.Info.Version.ToString()
+
+    End Sub
+
+End Class

@@ -109,8 +109,14 @@ Public Class frmMain
             Dim shmi As System.Reflection.MethodInfo = GetType(NotifyIcon).GetMethod("ShowContextMenu", System.Reflection.BindingFlags.NonPublic Or System.Reflection.BindingFlags.Instance)
 
             ' 引数を指定しないで実行する
-            shmi.Invoke(Notice, Nothing)
-            shmi.Invoke(Notice, Nothing)
+            If shmi Is Nothing Then
+                ' Mono's NotifyIcon has no ShowContextMenu: show the list at the pointer instead.
+                cmsMain.Show(Cursor.Position)
+                cmsMain.Show(Cursor.Position)
+            Else
+                shmi.Invoke(Notice, Nothing)
+                shmi.Invoke(Notice, Nothing)
+            End If
 
             ' Put back so that a right click still shows setup, help, version information and
             ' exit.

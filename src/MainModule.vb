@@ -6,12 +6,24 @@ Module MainModule
 
     Public Sub LoadHelp()
         Try
-            Process.Start("http://www.sample-vendor.example/QO/Help/Help.html")
+            StartPath("http://www.sample-vendor.example/QO/Help/Help.html")
         Catch ex As Win32Exception When ex.ErrorCode = &H80004005
             MessageBox.Show(ex.Message)
         Catch ex As Win32Exception
             MessageBox.Show(ex.Message)
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' Opens a file, folder or URL as Process.Start does. Mono on Linux hands none of them to the
+    ''' desktop, so there they go to xdg-open.
+    ''' </summary>
+    Public Sub StartPath(ByVal strPath As String)
+        If Environment.OSVersion.Platform = PlatformID.Unix Then
+            Process.Start("xdg-open", """" & strPath & """")
+        Else
+            Process.Start(strPath)
+        End If
     End Sub
 
     ''' <summary>

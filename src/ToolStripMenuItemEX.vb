@@ -75,7 +75,7 @@ Public Class ToolStripMenuItemEX
         If Not File.Exists(_Path) Then
             Return
         End If
-        Diagnostics.Process.Start(_Path)
+        StartPath(_Path)
     End Sub
     Private Sub ToolStripMenuItemEX_MouseDown(sender As Object, e As MouseEventArgs) Handles Me.MouseDown
         If e.Clicks <> 2 Then
@@ -84,7 +84,7 @@ Public Class ToolStripMenuItemEX
         If Not Directory.Exists(_Path) Then
             Return
         End If
-        Diagnostics.Process.Start(_Path)
+        StartPath(_Path)
     End Sub
 
     Private Sub ToolStripMenuItemEX_DropDownOpening(sender As Object, e As EventArgs) Handles Me.DropDownOpening

@@ -7,9 +7,14 @@ Imports System.Reflection
 ''' </summary>
 Module TestHelpers
 
-    Public Function NewConfigFolder() As String
+    Public Function NewFolder() As String
         Dim strFolder As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
         Directory.CreateDirectory(strFolder)
+        Return strFolder
+    End Function
+
+    Public Function NewConfigFolder() As String
+        Dim strFolder As String = NewFolder()
         Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", strFolder)
         Settings.Instance = Nothing
         Return strFolder

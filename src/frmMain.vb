@@ -82,7 +82,7 @@ Public Class frmMain
         End If
     End Sub
 
-    Private Sub tsmiHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub tsmiHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmsHelp.Click
         LoadHelp()
     End Sub
 

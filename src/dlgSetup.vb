@@ -17,6 +17,10 @@ Public Class dlgSetup
         dgvFolder.ClipboardCopyMode = DataGridViewClipboardCopyMode.EnableWithAutoHeaderText
         dgvFolder.RowHeadersWidthSizeMode = DataGridViewRowHeadersWidthSizeMode.DisableResizing
         dgvFolder.ColumnHeadersHeightSizeMode = DataGridViewColumnHeadersHeightSizeMode.DisableResizing
+        ' RowPostPaint draws the row numbers with the row style's Font and ForeColor, which Mono
+        ' leaves empty unless the template sets them.
+        dgvFolder.RowTemplate.DefaultCellStyle.Font = dgvFolder.Font
+        dgvFolder.RowTemplate.DefaultCellStyle.ForeColor = dgvFolder.ForeColor
         dgvFolder.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.Fill
         ' Full-row selection keeps CurrentRow meaningful for delete and reorder.
         dgvFolder.SelectionMode = DataGridViewSelectionMode.FullRowSelect

@@ -25,6 +25,10 @@ Public Class MenuTests
         Assert.Equal({Path.GetFileName(strFolder), "a.txt", "gone"}, Texts(items))
         Assert.Equal({True, True, False}, items.Cast(Of ToolStripItem)().Select(Function(item) item.Enabled).ToArray())
         Assert.Same(frm.cmsNotice, Notice.ContextMenuStrip)
+
+        Dim strLog As String = FakeXdgOpen()
+        items(1).PerformClick()
+        Assert.Equal(Path.Combine(strFolder, "a.txt"), Opened(strLog))
         frm.cmsMain.Close()
     End Sub
 

@@ -15,8 +15,8 @@ Module MainModule
     End Sub
 
     ''' <summary>
-    ''' Opens a file, folder or URL as Process.Start does. Mono on Linux hands none of them to the
-    ''' desktop, so there they go to xdg-open.
+    ''' Opens a file, folder or URL as Process.Start does. Debian's Mono does not hand them on to
+    ''' xdg-open itself, so on Linux they go to xdg-open here.
     ''' </summary>
     Public Sub StartPath(ByVal strPath As String)
         If Environment.OSVersion.Platform = PlatformID.Unix Then

@@ -110,7 +110,8 @@ Public Class frmMain
 
             ' 引数を指定しないで実行する
             If shmi Is Nothing Then
-                ' Mono's NotifyIcon has no ShowContextMenu: show the list at the pointer instead.
+                ' Mono's NotifyIcon has no ShowContextMenu: show the list at the pointer instead. The
+                ' second call places it by the size that the first call's Opening gave it.
                 cmsMain.Show(Cursor.Position)
                 cmsMain.Show(Cursor.Position)
             Else

@@ -137,7 +137,10 @@ Public Class frmMain
         Dim tsmi As ToolStripMenuItemEX
         For Each strTemp In strData
             ' The file holds one path per line, and each is split in two: "C:\Work\Report.txt"
-            ' gives "C:\Work" and "Report.txt".
+            ' gives "C:\Work" and "Report.txt". A blank line names no path and is skipped.
+            If strTemp.Trim() = "" Then
+                Continue For
+            End If
             tsmi = New ToolStripMenuItemEX(Path.GetDirectoryName(strTemp), Path.GetFileName(strTemp))
             cmsMain.Items.Add(tsmi)
         Next

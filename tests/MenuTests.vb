@@ -20,7 +20,7 @@ Public Class MenuTests
         Dim strFolder As String = NewFolder()
         File.WriteAllText(Path.Combine(strFolder, "a.txt"), "")
 
-        Dim items As ToolStripItemCollection = LeftClick(frm, strFolder, Path.Combine(strFolder, "a.txt"), Path.Combine(strFolder, "gone"))
+        Dim items As ToolStripItemCollection = LeftClick(frm, strFolder, "", Path.Combine(strFolder, "a.txt"), " ", Path.Combine(strFolder, "gone"))
 
         Assert.Equal({Path.GetFileName(strFolder), "a.txt", "gone"}, Texts(items))
         Assert.Equal({True, True, False}, items.Cast(Of ToolStripItem)().Select(Function(item) item.Enabled).ToArray())

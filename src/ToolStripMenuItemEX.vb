@@ -98,27 +98,31 @@ Public Class ToolStripMenuItemEX
         ' drops the placeholder.
         DropDown.Items.Clear()
 
-        For Each sDIR As String In Directory.GetDirectories(_Path)
-            If Not Settings.Instance.HiddenFlag Then
-                Dim DirAttr = File.GetAttributes(sDIR)
-                If (DirAttr And FileAttributes.Hidden) = FileAttributes.Hidden Then
-                    Continue For
+        ' A folder that cannot be read lists nothing, so it shows the placeholder below.
+        Try
+            For Each sDIR As String In Directory.GetDirectories(_Path)
+                If Not Settings.Instance.HiddenFlag Then
+                    Dim DirAttr = File.GetAttributes(sDIR)
+                    If (DirAttr And FileAttributes.Hidden) = FileAttributes.Hidden Then
+                        Continue For
+                    End If
                 End If
-            End If
-            Dim tcDIR As New ToolStripMenuItemEX(_Path, System.IO.Path.GetFileName(sDIR))
-            DropDown.Items.Add(tcDIR)
-        Next
+                Dim tcDIR As New ToolStripMenuItemEX(_Path, System.IO.Path.GetFileName(sDIR))
+                DropDown.Items.Add(tcDIR)
+            Next
 
-        For Each sFILE As String In Directory.GetFiles(_Path)
-            If Not Settings.Instance.HiddenFlag Then
-                Dim DirAttr = File.GetAttributes(sFILE)
-                If (DirAttr And FileAttributes.Hidden) = FileAttributes.Hidden Then
-                    Continue For
+            For Each sFILE As String In Directory.GetFiles(_Path)
+                If Not Settings.Instance.HiddenFlag Then
+                    Dim DirAttr = File.GetAttributes(sFILE)
+                    If (DirAttr And FileAttributes.Hidden) = FileAttributes.Hidden Then
+                        Continue For
+                    End If
                 End If
-            End If
-            Dim tcFile As New ToolStripMenuItemEX(_Path, System.IO.Path.GetFileName(sFILE))
-            DropDown.Items.Add(tcFile)
-        Next
+                Dim tcFile As New ToolStripMenuItemEX(_Path, System.IO.Path.GetFileName(sFILE))
+                DropDown.Items.Add(tcFile)
+            Next
+        Catch ex As UnauthorizedAccessException
+        End Try
 
         ' Empty folders, or folders whose items are all hidden, still show the placeholder.
         If DropDown.Items.Count = 0 Then

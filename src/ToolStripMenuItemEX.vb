@@ -35,6 +35,8 @@ Public Class ToolStripMenuItemEX
         ByRef psfi As SHFILEINFO,
         ByVal cbFileInfo As Integer,
         ByVal uFlags As Integer) As IntPtr
+
+    Private Declare Function DestroyIcon Lib "user32.dll" (ByVal hIcon As IntPtr) As Boolean
 #End Region
 
     Public Sub New(strPath As String, strName As String)
@@ -60,6 +62,8 @@ Public Class ToolStripMenuItemEX
                 Dim r As IntPtr = SHGetFileInfo(_Path, 0, fInfo, Marshal.SizeOf(fInfo), SHGFI_ICON Or SHGFI_SMALLICON)
                 Dim ico As Icon = Icon.FromHandle(fInfo.hIcon)
                 Image = ico.ToBitmap
+                ' The icon that SHGetFileInfo hands back is ours to free; Image holds a copy.
+                DestroyIcon(fInfo.hIcon)
             End If
         Catch ex As Exception
             ' A disabled item is skipped when its submenu opens, so it is never listed.

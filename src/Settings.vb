@@ -167,8 +167,12 @@ Public Class Settings
         ' Reads from the same path as LoadFromBinaryFile, so it works only on a file last written
         ' by SaveToXmlFile.
         Dim uSerializer As New XmlSerializer(GetType(Settings))
-        Dim obj As Object = uSerializer.Deserialize(fs)
-        fs.Close()
+        Dim obj As Object
+        Try
+            obj = uSerializer.Deserialize(fs)
+        Finally
+            fs.Close()
+        End Try
 
         ' Settingsオブジェクトのインスタンスを作成
         Settings.Instance = DirectCast(obj, Settings)
@@ -212,8 +216,12 @@ Public Class Settings
         bf.Binder = New SettingsBinder()
         ' The result replaces Instance wholesale, so references held to the previous instance keep
         ' the old values.
-        Dim obj As Object = bf.Deserialize(fs)
-        fs.Close()
+        Dim obj As Object
+        Try
+            obj = bf.Deserialize(fs)
+        Finally
+            fs.Close()
+        End Try
 
         ' Settingsオブジェクトのインスタンスを作成
         Settings.Instance = DirectCast(obj, Settings)

@@ -105,7 +105,7 @@ Public Class dlgSetup
     Private Sub dgvFolder_DragEnter(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles dgvFolder.DragEnter
 
         If e.Data.GetDataPresent(DataFormats.FileDrop) Then
-            e.Effect = DragDropEffects.Move
+            e.Effect = DragDropEffects.Copy
         Else
             e.Effect = DragDropEffects.None
         End If
@@ -141,8 +141,8 @@ Public Class dlgSetup
             Else
                 dgvFolder.Rows.Add(fbd.SelectedPath)
             End If
-            fbd.Dispose()
         End If
+        fbd.Dispose()
 
     End Sub
 
@@ -168,8 +168,8 @@ Public Class dlgSetup
                     dgvFolder.Rows.Add(strFile)
                 End If
             Next
-            ofd.Dispose()
         End If
+        ofd.Dispose()
 
     End Sub
 

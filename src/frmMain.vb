@@ -89,6 +89,7 @@ Public Class frmMain
     Private Sub tsmiAbout_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmsAbout.Click
         Dim dlgAbout As New dlgAbout
         dlgAbout.ShowDialog()
+        dlgAbout.Dispose()
     End Sub
 
     Private Sub tsmiExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmsExit.Click

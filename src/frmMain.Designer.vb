@@ -36,7 +36,7 @@ Partial Class frmMain
         '
         'cmsMain
         '
-        Me.cmsMain.Name = "cmsNotice"
+        Me.cmsMain.Name = "cmsMain"
         Me.cmsMain.RenderMode = System.Windows.Forms.ToolStripRenderMode.System
         Me.cmsMain.Size = New System.Drawing.Size(153, 26)
         '

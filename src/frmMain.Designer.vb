@@ -26,11 +26,11 @@ Partial Class frmMain
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmMain))
         Me.cmsMain = New System.Windows.Forms.ContextMenuStrip(Me.components)
         Me.cmsNotice = New System.Windows.Forms.ContextMenuStrip(Me.components)
-        Me.cmsSetup = New System.Windows.Forms.ToolStripMenuItem()
+        Me.tsmiSetup = New System.Windows.Forms.ToolStripMenuItem()
         Me.cmsSeparator1 = New System.Windows.Forms.ToolStripSeparator()
-        Me.cmsHelp = New System.Windows.Forms.ToolStripMenuItem()
-        Me.cmsAbout = New System.Windows.Forms.ToolStripMenuItem()
-        Me.cmsExit = New System.Windows.Forms.ToolStripMenuItem()
+        Me.tsmiHelp = New System.Windows.Forms.ToolStripMenuItem()
+        Me.tsmiAbout = New System.Windows.Forms.ToolStripMenuItem()
+        Me.tsmiExit = New System.Windows.Forms.ToolStripMenuItem()
         Me.cmsNotice.SuspendLayout()
         Me.SuspendLayout()
         '
@@ -42,40 +42,40 @@ Partial Class frmMain
         '
         'cmsNotice
         '
-        Me.cmsNotice.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.cmsSetup, Me.cmsSeparator1, Me.cmsHelp, Me.cmsAbout, Me.cmsExit})
+        Me.cmsNotice.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.tsmiSetup, Me.cmsSeparator1, Me.tsmiHelp, Me.tsmiAbout, Me.tsmiExit})
         Me.cmsNotice.Name = "cmsNotice"
         Me.cmsNotice.Size = New System.Drawing.Size(156, 120)
         '
-        'cmsSetup
+        'tsmiSetup
         '
-        Me.cmsSetup.Name = "cmsSetup"
-        Me.cmsSetup.Size = New System.Drawing.Size(155, 22)
-        Me.cmsSetup.Text = "設定(&S)..."
+        Me.tsmiSetup.Name = "tsmiSetup"
+        Me.tsmiSetup.Size = New System.Drawing.Size(155, 22)
+        Me.tsmiSetup.Text = "設定(&S)..."
         '
         'cmsSeparator1
         '
         Me.cmsSeparator1.Name = "cmsSeparator1"
         Me.cmsSeparator1.Size = New System.Drawing.Size(152, 6)
         '
-        'cmsHelp
+        'tsmiHelp
         '
-        Me.cmsHelp.Image = CType(resources.GetObject("cmsHelp.Image"), System.Drawing.Image)
-        Me.cmsHelp.Name = "cmsHelp"
-        Me.cmsHelp.ShortcutKeys = System.Windows.Forms.Keys.F1
-        Me.cmsHelp.Size = New System.Drawing.Size(155, 22)
-        Me.cmsHelp.Text = "ヘルプ(&H)"
+        Me.tsmiHelp.Image = CType(resources.GetObject("tsmiHelp.Image"), System.Drawing.Image)
+        Me.tsmiHelp.Name = "tsmiHelp"
+        Me.tsmiHelp.ShortcutKeys = System.Windows.Forms.Keys.F1
+        Me.tsmiHelp.Size = New System.Drawing.Size(155, 22)
+        Me.tsmiHelp.Text = "ヘルプ(&H)"
         '
-        'cmsAbout
+        'tsmiAbout
         '
-        Me.cmsAbout.Name = "cmsAbout"
-        Me.cmsAbout.Size = New System.Drawing.Size(155, 22)
-        Me.cmsAbout.Text = "バージョン情報(&A)"
+        Me.tsmiAbout.Name = "tsmiAbout"
+        Me.tsmiAbout.Size = New System.Drawing.Size(155, 22)
+        Me.tsmiAbout.Text = "バージョン情報(&A)"
         '
-        'cmsExit
+        'tsmiExit
         '
-        Me.cmsExit.Name = "cmsExit"
-        Me.cmsExit.Size = New System.Drawing.Size(155, 22)
-        Me.cmsExit.Text = "終了(&X)"
+        Me.tsmiExit.Name = "tsmiExit"
+        Me.tsmiExit.Size = New System.Drawing.Size(155, 22)
+        Me.tsmiExit.Text = "終了(&X)"
         '
         'frmMain
         '
@@ -92,11 +92,11 @@ Partial Class frmMain
     End Sub
     Friend WithEvents cmsMain As System.Windows.Forms.ContextMenuStrip
     Friend WithEvents cmsNotice As System.Windows.Forms.ContextMenuStrip
-    Friend WithEvents cmsSetup As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiSetup As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents cmsSeparator1 As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents cmsHelp As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents cmsAbout As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents cmsExit As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiHelp As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiAbout As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiExit As System.Windows.Forms.ToolStripMenuItem
     Private tsmiFolder As ToolStripMenuItem()
 
 End Class

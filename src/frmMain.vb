@@ -75,24 +75,24 @@ Public Class frmMain
         Dispose()
     End Sub
 
-    Private Sub tsmiSetup_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmsSetup.Click
+    Private Sub tsmiSetup_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsmiSetup.Click
         Dim dlgOption As New dlgSetup
         If dlgOption.ShowDialog() = Windows.Forms.DialogResult.Cancel Then
             ' 何もしない
         End If
     End Sub
 
-    Private Sub tsmiHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmsHelp.Click
+    Private Sub tsmiHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiHelp.Click
         LoadHelp()
     End Sub
 
-    Private Sub tsmiAbout_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmsAbout.Click
+    Private Sub tsmiAbout_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiAbout.Click
         Dim dlgAbout As New dlgAbout
         dlgAbout.ShowDialog()
         dlgAbout.Dispose()
     End Sub
 
-    Private Sub tsmiExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmsExit.Click
+    Private Sub tsmiExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiExit.Click
         Me.Close()
     End Sub
 

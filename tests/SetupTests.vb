@@ -82,7 +82,7 @@ Public Class SetupTests
         Dim frm As frmMain = LoadedMainForm()
         Dim strLog As String = FakeXdgOpen()
 
-        frm.cmsHelp.PerformClick()
+        frm.tsmiHelp.PerformClick()
 
         Assert.EndsWith("/QO/Help/Help.html", Opened(strLog))
     End Sub

@@ -51,7 +51,7 @@ Public Class StartTests
         AddHandler Notice.Disposed, Sub() blnDisposed = True
         Dim hWnd As IntPtr = frm.Handle
 
-        frm.cmsExit.PerformClick()
+        frm.tsmiExit.PerformClick()
 
         Assert.True(blnDisposed)
         Assert.True(frm.IsDisposed)

@@ -42,19 +42,19 @@ Module MainModule
         ' With the flag on, a shortcut of the same name is overwritten. With it off, the shortcut
         ' is deleted only if present.
         If Settings.Instance.StartupFlag Then
-            Dim clsShortcut As Object
-            Dim strTarget As String
             Dim objShortcut As Object
+            Dim strTarget As String
+            Dim objShell As Object
 
             ' This is a late-bound COM call. The members below are resolved only at run time, so a
             ' mistake there fails when the option is turned on, not at build.
-            objShortcut = CreateObject("WScript.Shell")
+            objShell = CreateObject("WScript.Shell")
             strTarget = Application.StartupPath
 
             ' オプションが選択された場合
-            clsShortcut = objShortcut.CreateShortcut(Path.Combine(strPath, strLinkName))
-            clsShortcut.targetpath() = Path.Combine(strTarget, strFileName)
-            clsShortcut.save()
+            objShortcut = objShell.CreateShortcut(Path.Combine(strPath, strLinkName))
+            objShortcut.TargetPath = Path.Combine(strTarget, strFileName)
+            objShortcut.Save()
         Else
             ' オプションが選択されていない場合
             If File.Exists(Path.Combine(strPath, strLinkName)) Then File.Delete(Path.Combine(strPath, strLinkName))

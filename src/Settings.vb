@@ -252,8 +252,7 @@ Public Class Settings
     ''' load or save.
     ''' </summary>
     Public Shared Function GetSettingPath() As String
-        Dim strSetting As String = Path.Combine(strDataPath, Application.ProductName & ".config")
-        Return strSetting
+        Return Path.Combine(strDataPath, Application.ProductName & ".config")
     End Function
 
     ' 設定ファイルの読み込みで Settings 型以外を許可しない

@@ -59,7 +59,7 @@ Public Class ToolStripMenuItemEX
         Try
             If strName <> NullString Then
                 Dim fInfo As New SHFILEINFO()
-                Dim r As IntPtr = SHGetFileInfo(_Path, 0, fInfo, Marshal.SizeOf(fInfo), SHGFI_ICON Or SHGFI_SMALLICON)
+                SHGetFileInfo(_Path, 0, fInfo, Marshal.SizeOf(fInfo), SHGFI_ICON Or SHGFI_SMALLICON)
                 Dim ico As Icon = Icon.FromHandle(fInfo.hIcon)
                 Image = ico.ToBitmap
                 ' The icon that SHGetFileInfo hands back is ours to free; Image holds a copy.

@@ -166,10 +166,10 @@ Public Class Settings
             System.IO.FileAccess.Read)
         ' Reads from the same path as LoadFromBinaryFile, so it works only on a file last written
         ' by SaveToXmlFile.
-        Dim uSerializer As New XmlSerializer(GetType(Settings))
+        Dim serializer As New XmlSerializer(GetType(Settings))
         Dim obj As Object
         Try
-            obj = uSerializer.Deserialize(fs)
+            obj = serializer.Deserialize(fs)
         Finally
             fs.Close()
         End Try
@@ -193,8 +193,8 @@ Public Class Settings
             System.IO.FileAccess.Write)
         ' FileMode.Create truncates any existing file at this path, including one written by
         ' SaveToBinaryFile.
-        Dim uSerializer As New XmlSerializer(GetType(Settings))
-        uSerializer.Serialize(fs, Settings.Instance)
+        Dim serializer As New XmlSerializer(GetType(Settings))
+        serializer.Serialize(fs, Settings.Instance)
         fs.Close()
     End Sub
 
